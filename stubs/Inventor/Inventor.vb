@@ -54,13 +54,13 @@ Namespace Inventor
             FullFileName = System.IO.Path.GetFullPath(FileName)
             Dim oSheet As Sheet = Nothing
             For Each Line As String In System.IO.File.ReadAllLines(FullFileName)
-                Dim Fields() As String = Line.Split(","c)
+                Dim Fields() As String = Line.Split(","c).Select(Function(f) f.Trim()).ToArray()
                 If Fields.Length = 3 Then
-                    oSheet = New Sheet With {.Name = Fields(0).Trim(), .Width = Val(Fields(1)), .Height = Val(Fields(2))}
+                    oSheet = New Sheet With {.Name = Fields(0), .Width = Val(Fields(1)), .Height = Val(Fields(2))}
                     Sheets.List.Add(oSheet)
                 ElseIf Fields.Length = 6 Then
                     oSheet.DrawingViews.List.Add(New DrawingView With {
-                        .Name = Fields(0).Trim(), .Position = New Point2d With {.X = Val(Fields(1)), .Y = Val(Fields(2))},
+                        .Name = Fields(0), .Position = New Point2d With {.X = Val(Fields(1)), .Y = Val(Fields(2))},
                         .Width = Val(Fields(3)), .Height = Val(Fields(4)), .ScaleFromBase = CBool(Fields(5))})
                 End If
             Next
