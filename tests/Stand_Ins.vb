@@ -31,7 +31,7 @@ Public Module Stand_Ins
 
         Dim Drawing As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".idw")
         IO.File.Copy("Sample.idw", Drawing)
-        Environment.SetEnvironmentVariable("INVENTOR_DRAWING", "")
+        Environment.SetEnvironmentVariable("INVENTOR_DRAWING", Drawing)
         GetObject(, "Inventor.Application").ActiveDocument = New Inventor.Document(Drawing)
         Return Drawing
 
@@ -51,12 +51,12 @@ Public Module Stand_Ins
             Sub()
                 For Each Box As Form In Application.OpenForms
                     If Box.Modal And Box.Visible Then
-                        Seen.Add(Box.Text & ": " & String.Join(" ", Texts(Box)))
+                        Seen.Add((Box.Text & ": " & String.Join(" ", Texts(Box))).Trim())
                         If Left.Count = 0 Then
                             Box.Close()
                         Else
                             Dim Parts() As String = Left.Dequeue().Split({":"c}, 2)
-                            If Parts.Length = 2 Then Find(Box, Function(c) TypeOf c Is TextBox Or TypeOf c Is ComboBox).Text = Parts(1)
+                            If Parts.Length = 2 Then Find(Box, Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = Parts(1)
                             CType(Find(Box, Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = Parts(0)), Button).PerformClick()
                         End If
                         Exit For
