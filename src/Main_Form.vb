@@ -55,6 +55,11 @@ Public Class Main_Form
         ''' Save_XML_Template all move it, so read it right after the call that set it.
         ''' </summary>
         Public Shared ViewIndex As Integer
+        ''' <summary>
+        ''' The sheet whose views the grid shows, set by List_DrawingViews. While the list's selection
+        ''' changes, it is still the sheet being left.
+        ''' </summary>
+        Public Shared Shown_Sheet As String
         Public Shared dSheet(999) As String
         Public Shared dView(999) As String
         Public Shared dCenterX(999) As Decimal
@@ -177,7 +182,7 @@ Public Class Main_Form
         If Me.Sheet_List.SelectedItems.Count = 0 Then
             ActiveSheet = Global_Vars.mSheet(0)
         Else
-            ActiveSheet = Sheet_List.SelectedItem.ToString()
+            ActiveSheet = Global_Vars.Shown_Sheet
         End If
         Dim RowIndex As Integer = 0
         Dim ColumnIndex As Integer
@@ -421,8 +426,8 @@ Public Class Main_Form
             Dim active_sheet As String
             Dim VI As Integer = 0
             Dim VFound As Boolean = False
-            active_sheet = Sheet_List.SelectedItem.ToString()
-            ' If no slot belongs to the selected sheet, ViewIndex keeps its previous value.
+            active_sheet = Global_Vars.Shown_Sheet
+            ' If no slot belongs to the shown sheet, ViewIndex keeps its previous value.
             While VFound = False And VI < 1000
                 If Global_Vars.mSheet(VI) = active_sheet Then
                     Global_Vars.ViewIndex = VI
@@ -485,6 +490,7 @@ Public Class Main_Form
         Else
             strSheet = Sheet_List.SelectedItem.ToString()
         End If
+        Global_Vars.Shown_Sheet = strSheet
         Get_ViewIndex()
 
         ' Stops at the first slot of another sheet or at the first empty slot.

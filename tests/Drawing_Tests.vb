@@ -81,6 +81,14 @@ Public Class Drawing_Tests
     End Sub
 
     <Fact>
+    Public Sub Picking_A_Sheet_Saves_Unsaved_Edits_Into_The_Sheet_Left()
+        Cell(0, 1).Value = "0.3"
+        Assert.Contains("Do you wish to save the changes?", Answer(Sub() Form.Sheet_List.SelectedIndex = 1, "Yes").Single())
+        Assert.Equal(0.3D, Main_Form.Global_Vars.mCenterX(0))
+        Assert.Equal("DETAIL 0.5 0.5 0.2 0.2", Row(0))
+    End Sub
+
+    <Fact>
     Public Sub Save_Writes_Edited_Values_Beside_The_Drawing()
         Cell(1, 1).Value = "0.7"
         Assert.Empty(Save())
