@@ -465,9 +465,9 @@ Public Class Main_Form
         Dim V_Loc As Integer = 0
 
         While V_Found = False And V_Loc < 1000
-            ' Matches on sheet name plus the new view name. On success, ViewIndex points at the
-            ' matching slot, and the caller reads the arrays there.
-            If Global_Vars.mSheet(V_Loc) = Global_Vars.ActiveSheet.Name And Global_Vars.mView_New(V_Loc) = Global_Vars.ActiveView.Name Then
+            ' Matches on sheet name plus the view's current name in the drawing. On success,
+            ' ViewIndex points at the matching slot, and the caller reads the arrays there.
+            If Global_Vars.mSheet(V_Loc) = Global_Vars.ActiveSheet.Name And Global_Vars.mView(V_Loc) = Global_Vars.ActiveView.Name Then
                 V_Found = True
                 Global_Vars.ViewIndex = V_Loc
             End If

@@ -139,6 +139,17 @@ Public Class Drawing_Tests
     End Sub
 
     <Fact>
+    Public Sub Update_Inventor_Renames_A_View_Renamed_In_The_Grid()
+        Cell(0, 0).Value = "FRONT"
+        Cell(0, 1).Value = "0.3"
+        Save()
+        Assert.Equal("Update Complete: Inventor Drawing Views Updated Successfully", Update_Inventor())
+        Assert.Equal("FRONT", View(1, 1).Name)
+        Assert.Equal(12.6, View(1, 1).Position.X, 6)
+        Assert.Equal("Update Complete: Inventor Drawing Views Updated Successfully", Update_Inventor())
+    End Sub
+
+    <Fact>
     Public Sub Update_Inventor_Lists_Sheets_And_Views_Missing_From_The_Data()
         Load_Template()
         Dim Message As String = Update_Inventor()
