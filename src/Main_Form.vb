@@ -282,7 +282,7 @@ Public Class Main_Form
             XML_Content = XML_Content & vbCrLf & XML_Template
 
             ' Substitute Active Data into the XML Template
-            XML_Content = Replace(XML_Content, "{View}", Global_Vars.mView(Global_Vars.ViewIndex))
+            XML_Content = Replace(XML_Content, "{View}", Global_Vars.mView_New(Global_Vars.ViewIndex))
             ' Decimals become text with the current culture's number format, and Load_XML_Click
             ' reads them back the same way.
             XML_Content = Replace(XML_Content, "{CenterX}", Global_Vars.mCenterX(Global_Vars.ViewIndex))
@@ -314,7 +314,7 @@ Public Class Main_Form
 
     ''' <summary>
     ''' Rebuilds both array sets from the open drawing. It also sets XML_FileName to the drawing
-    ''' path with every ".idw" (case-sensitive) replaced by ".xml".
+    ''' path with every ".idw" (in any case) replaced by ".xml".
     ''' </summary>
     Public Sub Index_Views()
 
@@ -345,7 +345,7 @@ Public Class Main_Form
         Dim SheetIndex As Integer = 1
 
         ' Set Filename for Saving/Loading XML Template
-        Global_Vars.XML_FileName = Replace(Global_Vars.oDrawingDoc.FullFileName, ".idw", ".xml")
+        Global_Vars.XML_FileName = Replace(Global_Vars.oDrawingDoc.FullFileName, ".idw", ".xml", Compare:=CompareMethod.Text)
 
         ' Load Views
         For Each oSheet In Global_Vars.oDrawingDoc.Sheets
@@ -628,6 +628,8 @@ Public Class Main_Form
             Next
             Sheet_List.Items.Add(XSheet_Label)
         Next
+        ' Slots after the template's views still hold the drawing's views from Index_Views.
+        Array.Clear(Global_Vars.mSheet, Global_Vars.ViewIndex, Global_Vars.mSheet.Length - Global_Vars.ViewIndex)
         List_DrawingViews()
 
         ' Enable the Save / AutoView Buttons

@@ -38,13 +38,13 @@ Public Class Drawing_Tests
     End Function
 
     ''' <summary>
-    ''' Loads, through the open dialog, a template of Sheet:1 with VIEW1 and VIEW9 and Sheet:3 with
-    ''' DETAIL, each centred at 0.4, 0.6 and 0.3 x 0.1 in size.
+    ''' Loads, through the open dialog, a template of Sheet:1 with VIEW1 and Sheet:3 with DETAIL, each
+    ''' centred at 0.4, 0.6 and 0.3 x 0.1 in size: fewer views than the drawing holds.
     ''' </summary>
     Private Sub Load_Template()
         Dim Template As String = IO.Path.ChangeExtension(Drawing, ".xml")
         Dim View As String = "<View label=""{0}""><CenterX>0.4</CenterX><CenterY>0.6</CenterY><ViewWidth>0.3</ViewWidth><ViewHeight>0.1</ViewHeight></View>"
-        IO.File.WriteAllText(Template, "<Drawing_Views><Sheet label=""Sheet:1"">" & String.Format(View, "VIEW1") & String.Format(View, "VIEW9") &
+        IO.File.WriteAllText(Template, "<Drawing_Views><Sheet label=""Sheet:1"">" & String.Format(View, "VIEW1") &
             "</Sheet><Sheet label=""Sheet:3"">" & String.Format(View, "DETAIL") & "</Sheet></Drawing_Views>")
         Answer(Sub() Form.Load_XML_Click(Nothing, EventArgs.Empty), "Open:" & Template)
     End Sub
@@ -90,13 +90,21 @@ Public Class Drawing_Tests
 
     <Fact>
     Public Sub Save_Writes_Edited_Values_Beside_The_Drawing()
+        Cell(0, 0).Value = "FRONT"
         Cell(1, 1).Value = "0.7"
         Assert.Empty(Save())
         Dim Saved As New Xml.XmlDocument
         Saved.Load(IO.Path.ChangeExtension(Drawing, ".xml"))
         Assert.Equal({"0.25", "0.7", "0.5"}, Saved.GetElementsByTagName("CenterX").Cast(Of Xml.XmlNode).Select(Function(n) n.InnerText))
+        Assert.Equal({"FRONT", "VIEW2", "DETAIL"}, Saved.GetElementsByTagName("View").Cast(Of Xml.XmlNode).Select(Function(n) n.Attributes("label").Value))
         Assert.Equal("Sheet:2", Saved.SelectSingleNode("//View[@label='DETAIL']").ParentNode.Attributes("label").Value)
         Assert.Equal(Color.FromArgb(255, 255, 255), Cell(1, 1).Style.BackColor)
+        ' A drawing named in upper case keeps its contents; the template goes beside it.
+        Dim Upper As String = Open_Drawing(".IDW")
+        Form.Load_Views_Click(Nothing, EventArgs.Empty)
+        Assert.Empty(Save())
+        Assert.StartsWith("Sheet:1,", IO.File.ReadAllText(Upper))
+        Assert.True(IO.File.Exists(IO.Path.ChangeExtension(Upper, ".xml")))
     End Sub
 
     <Fact>
@@ -116,7 +124,7 @@ Public Class Drawing_Tests
         Load_Template()
         Assert.Equal({"Sheet:1", "Sheet:3"}, Form.Sheet_List.Items.Cast(Of String))
         Assert.Equal("VIEW1 0.4 0.6 0.3 0.1", Row(0))
-        Assert.Equal("VIEW9 0.4 0.6 0.3 0.1", Row(1))
+        Assert.Equal(1, Form.SheetView_DataGrid.Rows.Count)
     End Sub
 
     <Fact>

@@ -25,11 +25,12 @@ Public Module Stand_Ins
     End Function
 
     ''' <summary>
-    ''' Opens a fresh copy of the sample drawing in the running Inventor stand-in and returns its path.
+    ''' Opens a fresh copy of the sample drawing, under the extension given, in the running Inventor
+    ''' stand-in and returns its path.
     ''' </summary>
-    Public Function Open_Drawing() As String
+    Public Function Open_Drawing(Optional Extension As String = ".idw") As String
 
-        Dim Drawing As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".idw")
+        Dim Drawing As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & Extension)
         IO.File.Copy("Sample.idw", Drawing)
         Environment.SetEnvironmentVariable("INVENTOR_DRAWING", Drawing)
         GetObject(, "Inventor.Application").ActiveDocument = New Inventor.Document(Drawing)
