@@ -274,7 +274,7 @@ Public Class Main_Form
                 If XML_Content <> "" Then
                     XML_Content = XML_Content & vbTab & "</Sheet>" & vbCrLf
                 End If
-                XML_Content = XML_Content & vbTab & "<Sheet label=" & Chr(34) & Global_Vars.mSheet(Global_Vars.ViewIndex) & Chr(34) & ">"
+                XML_Content = XML_Content & vbTab & "<Sheet label=" & Chr(34) & System.Security.SecurityElement.Escape(Global_Vars.mSheet(Global_Vars.ViewIndex)) & Chr(34) & ">"
                 ActiveSheet1 = Global_Vars.mSheet(Global_Vars.ViewIndex)
             End If
 
@@ -282,7 +282,7 @@ Public Class Main_Form
             XML_Content = XML_Content & vbCrLf & XML_Template
 
             ' Substitute Active Data into the XML Template
-            XML_Content = Replace(XML_Content, "{View}", Global_Vars.mView_New(Global_Vars.ViewIndex))
+            XML_Content = Replace(XML_Content, "{View}", System.Security.SecurityElement.Escape(Global_Vars.mView_New(Global_Vars.ViewIndex)))
             ' Decimals become text with the current culture's number format, and Load_XML_Click
             ' reads them back the same way.
             XML_Content = Replace(XML_Content, "{CenterX}", Global_Vars.mCenterX(Global_Vars.ViewIndex))
@@ -304,8 +304,8 @@ Public Class Main_Form
 
         ' Create the XML Template File
         Dim xmlObj As New System.Xml.XmlDocument
-        ' View and sheet names are inserted without escaping. LoadXml parses the text before Save
-        ' runs, so malformed content throws before the file is written.
+        ' View and sheet names are escaped where they are inserted. LoadXml parses the text before
+        ' Save runs, so malformed content throws before the file is written.
         xmlObj.LoadXml(XML_Content)
         xmlObj.Save(Global_Vars.XML_FileName)
         xmlObj = Nothing
@@ -981,8 +981,9 @@ Public Class Main_Form
         webClient.DownloadFile(URL, Global_Vars.Published_File)
 
         Global_Vars.Published_Read = My.Computer.FileSystem.ReadAllText(Global_Vars.Published_File)
-        ' Reads everything after "AppRev:". That text is compared with App_Rev below.
-        Global_Vars.Published_Rev = Read_TextElement(Global_Vars.Published_Read, "AppRev:", "EOF")
+        ' Reads everything after "AppRev:", less a trailing line break. That text is compared with
+        ' App_Rev below.
+        Global_Vars.Published_Rev = Read_TextElement(Global_Vars.Published_Read, "AppRev:", "EOF").Trim()
 
         If Global_Vars.App_Rev <> Global_Vars.Published_Rev Then
             Lbl_Update.Visible = True
