@@ -73,9 +73,7 @@ Public Class Main_Form
         Dim Conn_Result As Boolean = CheckForInternetConnection()
 
         If Conn_Result = False Then
-            Dim Polling_Response    As                    VariantType
-            ' This message box has no choices, so the response is not inspected.
-            Polling_Response = MsgBox("This Application requires an active Internet Connection to validate your license.  Please connect your Computer to your local Network And try again.", MsgBoxStyle.Critical, "Connection Error")
+            MsgBox("This Application requires an active Internet Connection to validate your license.  Please connect your Computer to your local Network And try again.", MsgBoxStyle.Critical, "Connection Error")
             ' Close does not leave this handler, so the steps below still run.
             Me.Close()
         End If
@@ -100,7 +98,7 @@ Public Class Main_Form
         ' Confirm Valid License
         If Microsoft.VisualBasic.Left(Lic_Status, 5) = "Valid" Then
             Register_License.Visible = False
-            Dim CheckUpdate As Boolean = App_Update()
+            App_Update()
         Else
             Deactivate_Buttons()
         End If
@@ -161,12 +159,10 @@ Public Class Main_Form
         Next
 
         If Update_Error = "" Then
-            Dim Polling_Response    As                    VariantType
-            Polling_Response = MsgBox("Inventor Drawing Views Updated Successfully", MsgBoxStyle.OkOnly, "Update Complete")
+            MsgBox("Inventor Drawing Views Updated Successfully", MsgBoxStyle.OkOnly, "Update Complete")
         Else
             Update_Error = "Inventor Drawing Views Updated with the following Errors/Exceptions:" & vbCrLf & vbCrLf & Update_Error
-            Dim Polling_Response    As                    VariantType
-            Polling_Response = MsgBox(Update_Error, MsgBoxStyle.Information, "Update Complete")
+            MsgBox(Update_Error, MsgBoxStyle.Information, "Update Complete")
         End If
 
     End Sub
@@ -210,8 +206,7 @@ Public Class Main_Form
                 Get_ViewIndex()
                 RowIndex = 0
             Else
-                Dim Polling_Response    As                    VariantType
-                Polling_Response = MsgBox("Save Failed:  Please correct the red-highlighted cells and try again", MsgBoxStyle.OkOnly, "View Data Error")
+                MsgBox("Save Failed:  Please correct the red-highlighted cells and try again", MsgBoxStyle.OkOnly, "View Data Error")
             End If
         End If
 
@@ -512,11 +507,9 @@ Public Class Main_Form
 
         ' Verifies that the View_Saved variable if false
         If Global_Vars.View_Saved = False Then
-            Dim reply    As                    VariantType
+            Dim reply As MsgBoxResult
             reply = MsgBox("Your changes to this Sheet have not been saved." & vbCrLf & vbCrLf & "Do you wish to save the changes?", MsgBoxStyle.YesNo, "Confirm Changes")
-            ' VariantType.Currency has the value 6, the same as MsgBoxResult.Yes, so this branch
-            ' runs when the user answers Yes.
-            If reply = VariantType.Currency Then
+            If reply = MsgBoxResult.Yes Then
                 Save_View_Data()
             End If
         End If
@@ -533,8 +526,7 @@ Public Class Main_Form
             ' none is running.
             Global_Vars.InventorApp = CType(GetObject(, "Inventor.Application"), Inventor.Application)
         Catch
-            Dim Polling_Response    As                    VariantType
-            Polling_Response = MsgBox("No instance of Autodesk Inventor is currently running.", MsgBoxStyle.OkOnly, "Application Error")
+            MsgBox("No instance of Autodesk Inventor is currently running.", MsgBoxStyle.OkOnly, "Application Error")
             Close_Inventor()
         End Try
 
@@ -542,14 +534,12 @@ Public Class Main_Form
         ' Close_Inventor ends the process, so oDoc is never Nothing past this check.
         oDoc = Global_Vars.InventorApp.ActiveDocument
         If IsNothing(oDoc) Then
-            Dim Polling_Response    As                    VariantType
-            Polling_Response = MsgBox("No Autodesk Inventor files are currently open.  Please open a valid Inventor Drawing Document and try again.", MsgBoxStyle.OkOnly, "Application Error")
+            MsgBox("No Autodesk Inventor files are currently open.  Please open a valid Inventor Drawing Document and try again.", MsgBoxStyle.OkOnly, "Application Error")
             Close_Inventor()
         End If
 
         If Not (oDoc.DocumentType = Inventor.DocumentTypeEnum.kDrawingDocumentObject) Then
-            Dim ActiveDoc    As                VariantType
-            ActiveDoc = MsgBox("AutoViewer is intended for use with Drawing Documents.  Please open a valid Inventor Drawing Document and try again.", MsgBoxStyle.OkOnly, "Invalid Document Type")
+            MsgBox("AutoViewer is intended for use with Drawing Documents.  Please open a valid Inventor Drawing Document and try again.", MsgBoxStyle.OkOnly, "Invalid Document Type")
             Close_Inventor()
         End If
 
@@ -683,8 +673,7 @@ Public Class Main_Form
             ' Alert on CustomMsg
             If CustomMsg <> "" Then
                 SheetView_DataGrid.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = ErrorColor
-                Dim Polling_Response    As                    VariantType
-                Polling_Response = MsgBox(CustomMsg, MsgBoxStyle.OkOnly, "View Data Error")
+                MsgBox(CustomMsg, MsgBoxStyle.OkOnly, "View Data Error")
                 Global_Vars.View_Errors = True
             End If
 
