@@ -594,9 +594,9 @@ Public Class Main_Form
         Dim XData(3) As String
         Global_Vars.ViewIndex = 0
         For Each objSheet As Xml.XmlElement In objXML.DocumentElement.GetElementsByTagName("Sheet")
-            XSheet_Label = GetAttibuteValue(objSheet, "label")
+            XSheet_Label = GetAttributeValue(objSheet, "label")
             For Each objView As Xml.XmlElement In objSheet.GetElementsByTagName("View")
-                XView_Label = GetAttibuteValue(objView, "label")
+                XView_Label = GetAttributeValue(objView, "label")
                 Xcount = 0
                 ' Child elements are taken by position, not by name, so they must appear as
                 ' CenterX, CenterY, ViewWidth, ViewHeight. A fifth child overflows XData.
@@ -629,11 +629,11 @@ Public Class Main_Form
 
     End Sub
 
-    Function GetAttibuteValue(node As Xml.XmlNode, attibutename As String) As String
+    Function GetAttributeValue(node As Xml.XmlNode, attributeName As String) As String
         Dim returnval As String = String.Empty
         If Not node Is Nothing AndAlso
                 Not node.Attributes Is Nothing Then
-            Dim namenode As Xml.XmlNode = node.Attributes.GetNamedItem(attibutename)
+            Dim namenode As Xml.XmlNode = node.Attributes.GetNamedItem(attributeName)
             If Not namenode Is Nothing Then
                 returnval = namenode.Value
             End If
