@@ -400,12 +400,10 @@ Public Class Main_Form
     Public Sub List_DrawingSheets()
 
         Dim oSheet As Inventor.Sheet
-        Dim SheetIndex As Integer = 1
 
         Sheet_List.Items.Clear()
         For Each oSheet In Global_Vars.oDrawingDoc.Sheets
             Sheet_List.Items.Add(oSheet.Name) ' Add Sheet to the listbox options
-            SheetIndex = SheetIndex + 1
         Next
 
     End Sub
