@@ -860,7 +860,6 @@ Public Class Main_Form
     ''' </summary>
     Public Function Find_DrawingView(ViewLabel As String) As String
 
-        Dim strSheets As String = ""
         Dim i, j As Integer
         Dim oDrawingViews As Inventor.DrawingViews
         Dim oDrawingView As Inventor.DrawingView
@@ -871,12 +870,11 @@ Public Class Main_Form
             For j = 1 To oDrawingViews.Count
                 oDrawingView = oDrawingViews(j)
                 If oDrawingView.Name = ViewLabel Then
-                    oSheet = Global_Vars.oDrawingDoc.Document.Sheets.Item(i)
                     Return oSheet.Name & "@" & oDrawingView.Name
                 End If
             Next
         Next
-        Return strSheets
+        Return ""
 
     End Function
 

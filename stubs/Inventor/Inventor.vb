@@ -76,12 +76,6 @@ Namespace Inventor
             End Get
         End Property
 
-        Public ReadOnly Property Document As Document
-            Get
-                Return Me
-            End Get
-        End Property
-
     End Class
 
     ''' <summary>
