@@ -415,7 +415,7 @@ Public Class Main_Form
             Global_Vars.ViewIndex = 0
         Else
 
-            ' Set the ViewIndex to the first item on the listing in self.SheetView_DataGrid for the active Sheet
+            ' Set the ViewIndex to the first slot of the Sheet shown in SheetView_DataGrid
             Dim active_sheet As String
             Dim VI As Integer = 0
             Dim VFound As Boolean = False
@@ -917,7 +917,7 @@ Public Class Main_Form
         AspectRatio = UserWidth / UserHeight
         AllowedRatio = MaxScaleX / MaxScaleY
 
-        ' Check for Sphere of Influence
+        ' Views scaled from their base view keep that scale
         If Global_Vars.ActiveView.ScaleFromBase = True Then
         Else
 
